@@ -28,6 +28,7 @@ Partial Class Form2
         '
         'UcFunctionKey1
         '
+        Me.UcFunctionKey1.AutoSize = True
         Me.UcFunctionKey1.Location = New System.Drawing.Point(12, 12)
         Me.UcFunctionKey1.Name = "UcFunctionKey1"
         Me.UcFunctionKey1.Size = New System.Drawing.Size(471, 63)
