@@ -97,6 +97,21 @@ Public Class UcNumber
 
     End Sub
 
+    ''' <summary>
+    ''' Ctrl+V を WM_PASTE と同じ貼り付け処理に渡します（WM_PASTE を送らずに貼り付けるテキストボックス用）
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+
+        If keyData = (Keys.Control Or Keys.V) _
+            AndAlso Me.PermitChars IsNot Nothing AndAlso 0 < Me.PermitChars.Length Then
+            Me.OnPaste(New EventArgs())
+            Return True
+        End If
+
+        Return MyBase.ProcessCmdKey(msg, keyData)
+
+    End Function
+
 #End Region
 
 #Region " イベント処理 "
