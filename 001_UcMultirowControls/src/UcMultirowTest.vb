@@ -392,8 +392,11 @@ Partial Public Class UcMultirowTest
         Dim ctrl As Control = CType(sender, Control)
         ' Focus entering the panel itself goes to the last active row. Entering a row makes it the
         ' active one. Before any row has been entered, nothing happens.
-        If ctrl.Name = "PNL_Row" AndAlso Not IsNothing(_activeRow) Then
-            CType(_activeRow, RowTest).FNC_FST_ENT_MROW()
+        ' Mono also raises Enter on the panel when focus moves between rows, and finishes the
+        ' selection that raised Enter after this handler; so only focus coming from outside is
+        ' moved, once that selection is done.
+        If ctrl.Name = "PNL_Row" AndAlso Not IsNothing(_activeRow) AndAlso Not PNL_Row.ContainsFocus Then
+            BeginInvoke(New MethodInvoker(AddressOf CType(_activeRow, RowTest).FNC_FST_ENT_MROW))
         ElseIf IsNumeric(ctrl.Name) = True Then
             _activeRow = ctrl
         End If
