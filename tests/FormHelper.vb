@@ -33,6 +33,12 @@ Friend Module FormHelper
         Return result
     End Function
 
+    ''' <summary>Focus moved to the control, with what that raises handled.</summary>
+    Sub Enter(ByVal ctl As Control)
+        ctl.Focus()
+        Application.DoEvents()
+    End Sub
+
     Sub Press(ByVal ctl As Control, ByVal key As Keys)
         Raise(ctl, "OnKeyDown", New KeyEventArgs(key))
     End Sub

@@ -107,8 +107,7 @@ Public Class JobTests
     <Fact>
     Public Sub GetActiveShowsTheRowAndCellLastEntered()
         Using form = OpenForm1()
-            Find(Of Control)(form, "UcMultirowTest1", "1", "MelravexDate1").Focus()
-            Application.DoEvents()
+            Enter(Find(Of Control)(form, "UcMultirowTest1", "1", "MelravexDate1"))
 
             Click(form, "GroupBox1", "Button3")
 
@@ -127,7 +126,7 @@ Public Class JobTests
             Click(form, "GroupBox1", "Button4")
 
             Dim before = Find(Of Control)(form, "Panel1", "Button1")
-            before.Focus()
+            Enter(before)
             form.SelectNextControl(before, True, True, True, True)
             Application.DoEvents()
 
@@ -181,7 +180,7 @@ Public Class JobTests
     Public Sub EnterAndDownMoveForwardUpMovesBack()
         Using form = OpenForm1()
             Dim text = Find(Of Control)(form, "Panel1", "UcTextBox1")
-            text.Focus()
+            Enter(text)
 
             Press(text, Keys.Enter)
             Assert.Same(Find(Of Control)(form, "Panel1", "UcNumber1"), Focused(form))
@@ -196,13 +195,12 @@ Public Class JobTests
     Public Sub NumberBoxTakesOnlyPermittedCharactersAndFormatsOnLeaving()
         Using form = OpenForm1()
             Dim number = Find(Of UcNumber)(form, "Panel1", "UcNumber1")
-            number.Focus()
+            Enter(number)
 
             Type(number, "1a2.5.")
             Assert.Equal("12.5", number.Text)
 
-            Find(Of Control)(form, "Panel1", "UcDate1").Focus()
-            Application.DoEvents()
+            Enter(Find(Of Control)(form, "Panel1", "UcDate1"))
             Assert.Equal("12.50", number.Text)
         End Using
     End Sub
@@ -211,7 +209,7 @@ Public Class JobTests
     Public Sub CtrlVPastesOnlyPermittedCharactersIntoANumberBox()
         Using form = OpenForm1()
             Dim number = Find(Of UcNumber)(form, "Panel1", "UcNumber1")
-            number.Focus()
+            Enter(number)
             Clipboard.SetText("x$9,8")
 
             Raise(number, "ProcessCmdKey", New Message(), Keys.Control Or Keys.V)

@@ -47,11 +47,11 @@ Public Class RuleTests
         Using form = OpenForm1()
             Dim row = Function(name As String) Find(Of Control)(form, "UcMultirowTest1", name)
 
-            Find(Of Control)(row("1"), "MelravexTextBox1").Focus()
+            Enter(Find(Of Control)(row("1"), "MelravexTextBox1"))
             Press(Find(Of Control)(row("1"), "MelravexTextBox1"), Keys.Up)
             Assert.True(row("0").Contains(Focused(form)))
 
-            Find(Of Control)(row("0"), "MelravexTextBox1").Focus()
+            Enter(Find(Of Control)(row("0"), "MelravexTextBox1"))
             Press(Find(Of Control)(row("0"), "MelravexTextBox1"), Keys.Up)
             Assert.Same(Find(Of Control)(form, "Panel1", "TXT_設定行"), Focused(form))
         End Using
@@ -62,7 +62,7 @@ Public Class RuleTests
         Using form = OpenForm1()
             Dim row = Find(Of Control)(form, "UcMultirowTest1", "1")
             Dim radio = Find(Of Control)(row, "MelravexRadioButton2")
-            radio.Focus()
+            Enter(radio)
 
             Press(radio, Keys.Up)
 
@@ -74,7 +74,7 @@ Public Class RuleTests
     Public Sub SpaceClicksAButton()
         Using form = OpenForm1()
             Dim button = Find(Of Control)(form, "UcMultirowTest1", "1", "MelravexButton1")
-            button.Focus()
+            Enter(button)
 
             Press(button, Keys.Space)
             Raise(button, "OnKeyUp", New KeyEventArgs(Keys.Space))
@@ -107,14 +107,11 @@ Public Class RuleTests
             Dim post = Find(Of MaskedTextBox)(form, "Panel1", "UcPost1")
             post.Text = "1234567"
 
-            post.Focus()
-            Application.DoEvents()
+            Enter(post)
             Assert.Equal(8, post.SelectionLength)
-            combo.Focus()
-            Application.DoEvents()
+            Enter(combo)
             Assert.Equal(combo.Text.Length, combo.SelectionLength)
-            text.Focus()
-            Application.DoEvents()
+            Enter(text)
             Assert.Equal(3, text.SelectionLength)
         End Using
     End Sub
@@ -123,11 +120,10 @@ Public Class RuleTests
     Public Sub NumberBoxClearsNonNumericTextOnLeavingAndKeepsFocus()
         Using form = OpenForm1()
             Dim number = Find(Of UcNumber)(form, "Panel1", "UcNumber1")
-            number.Focus()
+            Enter(number)
             Type(number, "1-2")
 
-            Find(Of Control)(form, "Panel1", "UcDate1").Focus()
-            Application.DoEvents()
+            Enter(Find(Of Control)(form, "Panel1", "UcDate1"))
 
             Assert.Equal("", number.Text)
             Assert.Same(number, Focused(form))
@@ -140,16 +136,14 @@ Public Class RuleTests
             Dim [date] = Find(Of UcDate)(form, "Panel1", "UcDate1")
             Dim post = Find(Of Control)(form, "Panel1", "UcPost1")
 
-            [date].Focus()
+            Enter([date])
             [date].Text = "121212"
-            post.Focus()
-            Application.DoEvents()
+            Enter(post)
             Assert.Equal("12/12/12", [date].Text)
 
-            [date].Focus()
+            Enter([date])
             [date].Text = "991399"
-            post.Focus()
-            Application.DoEvents()
+            Enter(post)
             Assert.Equal("  /  /", [date].Text)
         End Using
     End Sub
