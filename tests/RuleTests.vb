@@ -137,9 +137,9 @@ Public Class RuleTests
             Dim post = Find(Of Control)(form, "Panel1", "UcPost1")
 
             Enter([date])
-            [date].Text = "121212"
+            [date].Text = "261215"
             Enter(post)
-            Assert.Equal("12/12/12", [date].Text)
+            Assert.Equal("26/12/15", [date].Text)
 
             Enter([date])
             [date].Text = "991399"
