@@ -95,12 +95,17 @@ Public Class JobTests
         Using form = OpenForm1()
             Dim rows = Find(Of Control)(form, "UcMultirowTest1", "PNL_Row")
             Dim former2 = Find(Of Control)(rows, "2")
+            Enter(Find(Of Control)(rows, "1", "MelravexDate1"))
+            Enter(Find(Of Control)(form, "GroupBox2", "TXT_指定行"))
             Find(Of Control)(form, "GroupBox2", "TXT_指定行").Text = "1"
 
             Click(form, "GroupBox2", "Button6")
 
             Assert.Equal({"0", "1"}, From row As Control In rows.Controls Select row.Name)
             Assert.Same(former2, rows.Controls(1))
+            ' The deleted row was the active one, so no row is active now.
+            Click(form, "GroupBox1", "Button3")
+            Assert.Equal("", Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text)
         End Using
     End Sub
 
@@ -119,8 +124,11 @@ Public Class JobTests
     <Fact>
     Public Sub SetActiveSendsFocusEnteringTheRowsToThatCell()
         Using form = OpenForm1()
-            Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text = "2"
+            Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text = "x"
             Find(Of Control)(form, "GroupBox1", "TXT_アクティブセル").Text = "MelravexNumber1"
+            ' No row has been active yet, so this sets nothing.
+            Click(form, "GroupBox1", "Button4")
+            Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text = "2"
             Click(form, "GroupBox1", "Button4")
             Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text = "x"
             Click(form, "GroupBox1", "Button4")

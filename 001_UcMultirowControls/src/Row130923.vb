@@ -47,8 +47,8 @@ Public Class Row130923
         Next
 
         ' TypeName compares the runtime class name only, so a control of another class is left
-        ' without a list.
-        If TypeName(getCell) <> "UcCombo" Then
+        ' without a list, as is a combo of another name.
+        If TypeName(getCell) <> "UcCombo" OrElse getCell.Name <> cellName Then
             Exit Sub
         End If
 

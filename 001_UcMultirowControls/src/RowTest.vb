@@ -96,9 +96,9 @@ Public Class RowTest
             End If
         Next
 
-        ' TypeName(Nothing) is "Nothing", so an empty Controls collection exits here. A subclass
-        ' of MelravexCombo is not bound either.
-        If TypeName(CTL) <> "MelravexCombo" Then
+        ' TypeName(Nothing) is "Nothing", so an empty Controls collection exits here, as does a
+        ' name that no control has. A subclass of MelravexCombo is not bound either.
+        If TypeName(CTL) <> "MelravexCombo" OrElse CTL.Name <> cellName Then
             Exit Sub
         End If
 

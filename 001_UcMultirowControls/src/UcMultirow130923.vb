@@ -4,6 +4,13 @@
 ''' </summary>
 Public Class UcMultirow130923
     Private _activeRow As System.Windows.Forms.Control = Nothing
+
+    Public Sub New()
+        InitializeComponent()
+        ' The designer leaves out the default MaxMrow, so its rows are built here.
+        FNC_SET_TMP()
+    End Sub
+
     ''' <summary>
     ''' This is empty until a row has been entered.
     ''' </summary>
@@ -136,6 +143,10 @@ Public Class UcMultirow130923
     End Function
 
     Private Sub FNC_ACEL_SET(ByVal index As String, ByVal cellName As String)
+        If Not IsNumeric(index) Then
+            Exit Sub
+        End If
+
         Dim row As Row130923 = UTL_Com.FindControl(Me, index)
         row.FNC_ACEL_SET(cellName)
     End Sub
@@ -207,12 +218,17 @@ Public Class UcMultirow130923
 
     ''' <summary>
     ''' Example: MaxMrow = 3 gives rows "0", "1", "2". Zero or a negative value leaves the panel
-    ''' empty.
+    ''' empty. The old rows are released and no row is active.
     ''' </summary>
     Private Sub FNC_SET_TMP()
         Dim intIdx As Integer = 0
         Dim obj As Object = Nothing
+        Dim oldRows As New ArrayList(PNL_Row.Controls)
         PNL_Row.Controls.Clear()
+        For Each oldRow As System.Windows.Forms.Control In oldRows
+            oldRow.Dispose()
+        Next
+        _activeRow = Nothing
         For intIdx = 0 To _maxMrow - 1
             obj = New Row130923
             ' The Name is set before Add because ControlAdded uses the Name to decide whether to
@@ -233,11 +249,18 @@ Public Class UcMultirow130923
 
     ''' <summary>
     ''' Example: rows 0 to 3, delete "1". Row 2 becomes 1, row 3 becomes 2, and the count goes from
-    ''' 4 to 3.
+    ''' 4 to 3. A deleted active row leaves no row active.
     ''' </summary>
     Public Sub DeleteRow(ByVal index As String)
         PNL_Row.SuspendLayout()
-        PNL_Row.Controls.Remove(CType(UTL_Com.FindControl(Me, index), Row130923))
+        Dim delRow As Row130923 = UTL_Com.FindControl(Me, index)
+        If _activeRow Is delRow Then
+            _activeRow = Nothing
+        End If
+        PNL_Row.Controls.Remove(delRow)
+        If Not (IsNothing(delRow)) Then
+            delRow.Dispose()
+        End If
         Dim intIdx As Long
         ' The ascending order and the earlier Remove prevent two rows sharing a name at the time
         ' of a lookup. CLng raises InvalidCastException for non-numeric text.

@@ -3,9 +3,14 @@ Imports UserControls
 Public Class UcMultirow130923B
     Private _activeRow As Control = Nothing
     ''' <summary>
-    ''' Rows are created only when MaxMrow is assigned; this starting value alone creates none.
+    ''' The designer leaves out this default, so the constructor builds its rows.
     ''' </summary>
     Private _maxMrow As Integer = 2
+
+    Public Sub New()
+        InitializeComponent()
+        FNC_SET_TMP()
+    End Sub
     '-----------------------------------------------------------------
     ' Mrow 활성 Index
     '-----------------------------------------------------------------
@@ -155,6 +160,9 @@ Public Class UcMultirow130923B
         Return fn_return
     End Function
     Private Sub FNC_ACEL_SET(ByVal index As String, cellName As String)
+        If IsNumeric(index) = False Then
+            Return
+        End If
         Dim mrow As Row130923B = UTL_Com.FindControl(Me, index)
         mrow.FNC_ACEL_SET(cellName)
     End Sub
@@ -214,9 +222,14 @@ Public Class UcMultirow130923B
     Private Sub FNC_SET_TMP()
         Dim indx As Integer = 0
         Dim tmpRow130923B As Object = Nothing
-        ' All rows and their values are discarded; the new rows are named "0" to MaxMrow-1. A
-        ' value of zero or less leaves no rows.
+        ' All rows and their values are discarded and released, and no row stays active; the new
+        ' rows are named "0" to MaxMrow-1. A value of zero or less leaves no rows.
+        Dim oldRows As New ArrayList(PNL_Row.Controls)
         PNL_Row.Controls.Clear()
+        For Each oldRow As Control In oldRows
+            oldRow.Dispose()
+        Next
+        _activeRow = Nothing
         For indx = 0 To _maxMrow - 1
             ' The name must be set before Add, because the ControlAdded handler wires CellClick
             ' and CellTextChanged only when the added control's name is numeric.
@@ -241,8 +254,15 @@ Public Class UcMultirow130923B
         PNL_Row.SuspendLayout()
 
         ' The row is removed before renaming, so the row that takes over its name is the only
-        ' control with that name.
-        PNL_Row.Controls.Remove(CType(UTL_Com.FindControl(Me, index), Row130923B))
+        ' control with that name. A deleted active row leaves no row active.
+        Dim delRow As Row130923B = UTL_Com.FindControl(Me, index)
+        If _activeRow Is delRow Then
+            _activeRow = Nothing
+        End If
+        PNL_Row.Controls.Remove(delRow)
+        If Not IsNothing(delRow) Then
+            delRow.Dispose()
+        End If
 
         ' Rows above the removed one shift down by one, so names stay 0 to count-1. Example:
         ' deleting "1" of 4 rows renames "2" and "3" to "1" and "2"; the count becomes 3.

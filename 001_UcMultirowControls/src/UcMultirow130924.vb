@@ -3,6 +3,12 @@ Public Class UcMultirow130924
     Private _activeRow As Control = Nothing
     Private _maxMrow As Integer = 2
 
+    Public Sub New()
+        InitializeComponent()
+        'デザイナが既定のMaxMrowを書かないので、ここで行を作る
+        FNC_SET_TMP()
+    End Sub
+
 #Region "プロパティ・ファンクション"
 
 #Region "プロパティ"
@@ -185,6 +191,10 @@ Public Class UcMultirow130924
     'アクティブな列を設定する
     '''</summary>
     Private Sub FNC_ACEL_SET(ByVal index As String, ByVal cellName As String)
+        '行が存在する時のみ
+        If IsNumeric(index) = False Then
+            Exit Sub
+        End If
         CType(UTL_Com.FindControl(Me, index), Row130923B).FNC_ACEL_SET(cellName)
     End Sub
 
@@ -281,9 +291,14 @@ Public Class UcMultirow130924
     Private Sub FNC_SET_TMP()
         Dim _tabIndex = 0
         Dim _newRow = Nothing
-        ' All rows are discarded and rebuilt empty, so changing MaxMrow loses any values already
-        ' entered.
+        ' All rows are discarded, released and rebuilt empty, so changing MaxMrow loses any values
+        ' already entered and leaves no row active.
+        Dim _oldRows As New ArrayList(PNL_Row.Controls)
         PNL_Row.Controls.Clear()
+        For Each _oldRow As Control In _oldRows
+            _oldRow.Dispose()
+        Next
+        _activeRow = Nothing
         For _tabIndex = 0 To _maxMrow - 1
             _newRow = New Row130923B
             ' The name is set before Add so the ControlAdded handler sees a numeric name and
@@ -323,7 +338,15 @@ Public Class UcMultirow130924
     Public Sub DeleteRow(ByVal index As String)
         Dim _tabIndex As Long
         PNL_Row.SuspendLayout()
-        PNL_Row.Controls.Remove(CType(UTL_Com.FindControl(Me, index), Row130923B))
+        Dim _delRow As Row130923B = CType(UTL_Com.FindControl(Me, index), Row130923B)
+        'アクティブ行を削除した場合、アクティブ行は無し
+        If _activeRow Is _delRow Then
+            _activeRow = Nothing
+        End If
+        PNL_Row.Controls.Remove(_delRow)
+        If IsNothing(_delRow) = False Then
+            _delRow.Dispose()
+        End If
         ' This loop bound uses the old row count, so _maxMrow is only decremented after the loop.
         For _tabIndex = CType(index, Long) + 1 To _maxMrow - 1
             CType(UTL_Com.FindControl(Me, CType(_tabIndex, String)), Row130923B).TabIndex = _tabIndex - 1

@@ -107,7 +107,7 @@ Public Class UcMultirow130930
         End Get
         Set(ByVal value As Integer)
             _maxMrow = value
-            ' Each set builds _maxMrow rows from the template and appends them.
+            ' Each set replaces the rows with _maxMrow rows built from the template.
             FNC_SET_TMP()
         End Set
     End Property
@@ -189,6 +189,10 @@ Public Class UcMultirow130930
     End Function
 
     Private Sub FNC_ACEL_SET(ByVal index As String, ByVal cellName As String)
+
+        If IsNumeric(index) = False Then
+            Exit Sub
+        End If
 
         Dim rw As Row130923B = CType(UTL_Com.FindControl(Me, index), Row130923B)
 
@@ -287,8 +291,9 @@ Public Class UcMultirow130930
     End Function
 
     ''' <summary>
-    ''' Takes the first control in PNL_Designer as the template and appends _maxMrow new instances
-    ''' of its type to PNL_Row, named "0" to _maxMrow - 1. Rows already in PNL_Row are kept.
+    ''' Takes the first control in PNL_Designer as the template and fills PNL_Row with _maxMrow new
+    ''' instances of its type, named "0" to _maxMrow - 1. Rows already in PNL_Row are released, and
+    ''' no row stays active.
     ''' PNL_Designer must hold a UserControl whose type has a public parameterless constructor.
     ''' </summary>
     Private Sub FNC_SET_TMP()
@@ -303,6 +308,13 @@ Public Class UcMultirow130930
             Exit For
 
         Next
+
+        Dim oldRows As New ArrayList(PNL_Row.Controls)
+        PNL_Row.Controls.Clear()
+        For Each oldRow As Control In oldRows
+            oldRow.Dispose()
+        Next
+        _activeRow = Nothing
 
         For num = 0 To _maxMrow - 1
 
@@ -341,8 +353,15 @@ Public Class UcMultirow130930
 
         ' The row is removed while it still has its numeric name, so ControlRemoved detaches its
         ' row events. The rows after it then shift down one name each: of 4 rows, deleting "1"
-        ' renames 2 to 1 and 3 to 2, leaving 3 rows.
-        PNL_Row.Controls.Remove(CType(UTL_Com.FindControl(Me, index), Row130923B))
+        ' renames 2 to 1 and 3 to 2, leaving 3 rows. A deleted active row leaves no row active.
+        Dim delRow As Row130923B = CType(UTL_Com.FindControl(Me, index), Row130923B)
+        If _activeRow Is delRow Then
+            _activeRow = Nothing
+        End If
+        PNL_Row.Controls.Remove(delRow)
+        If IsNothing(delRow) = False Then
+            delRow.Dispose()
+        End If
 
         For num As Long = CLng(index) + 1 To _maxMrow - 1
             'タブインデックスを変更

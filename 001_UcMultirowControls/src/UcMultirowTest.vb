@@ -11,7 +11,8 @@ Partial Public Class UcMultirowTest
         InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
-
+        ' The designer leaves out the default MaxMrow, so its rows are built here.
+        FNC_SET_TMP()
     End Sub
 
 
@@ -197,6 +198,7 @@ Partial Public Class UcMultirowTest
     ''' アクティブなセルのコントロールを設定する
     ''' </summary>
     Private Sub FNC_ACEL_SET(ByVal index As String, ByVal cellName As String)
+        If Not IsNumeric(index) Then Exit Sub
         CType(UTL_Com.FindControl(Me, index), RowTest).FNC_ACEL_SET(cellName)
     End Sub
 
@@ -253,14 +255,20 @@ Partial Public Class UcMultirowTest
     End Function
 
     ''' <summary>
-    ''' Rebuilds the rows from scratch, so every value already entered is lost. Each row's Name is
-    ''' its position as text ("0" to "n-1"), and every lookup by index depends on that.
+    ''' Rebuilds the rows from scratch, so every value already entered is lost and no row is
+    ''' active. Each row's Name is its position as text ("0" to "n-1"), and every lookup by index
+    ''' depends on that.
     ''' </summary>
     Private Sub FNC_SET_TMP()
         Dim i As Integer = 0
         Dim r As Object = Nothing
+        Dim oldRows As New ArrayList(Me.PNL_Row.Controls)
 
         Me.PNL_Row.Controls.Clear()
+        For Each oldRow As Control In oldRows
+            oldRow.Dispose()
+        Next
+        _activeRow = Nothing
         For i = 0 To _maxMrow - 1
             r = New RowTest()
             ' The name is set before the row is added so that ChildControls_ControlAdded sees a
@@ -285,8 +293,11 @@ Partial Public Class UcMultirowTest
         Me.PNL_Row.SuspendLayout()
 
         ' The row is removed while it still has its numeric name, so ChildControls_ControlRemoved
-        ' unhooks its row events.
-        Me.PNL_Row.Controls.Remove(CType(UTL_Com.FindControl(Me, index), RowTest))
+        ' unhooks its row events. A deleted active row leaves no row active.
+        Dim delRow As RowTest = CType(UTL_Com.FindControl(Me, index), RowTest)
+        If _activeRow Is delRow Then _activeRow = Nothing
+        Me.PNL_Row.Controls.Remove(delRow)
+        If Not IsNothing(delRow) Then delRow.Dispose()
 
         ' Later rows move down one name, so the names stay contiguous. _activeRow keeps the same
         ' control, so ActiveRowIndex follows the row to its new number.
