@@ -94,6 +94,9 @@ Public Class RuleTests
             text.AllowNewlineCharacter = True
             text.Text = "ab" & vbCrLf & "cdef"
             Assert.Equal("ab" & vbCrLf & "c", text.Text)
+
+            text.Text = Nothing
+            Assert.Equal("", text.Text)
         End Using
     End Sub
 

@@ -133,8 +133,8 @@ Public Class UcNumber
             End If
 
         End If
-        '数値以外のキーの入力を禁止
-        If Not HasPermitChars(e.KeyChar(), Me.PermitChars) Then
+        '数値以外のキーの入力を禁止（PermitChars 未設定時は WM_PASTE と同じく制限なし）
+        If Me.PermitChars IsNot Nothing AndAlso Not HasPermitChars(e.KeyChar(), Me.PermitChars) Then
             e.Handled = True
         End If
 

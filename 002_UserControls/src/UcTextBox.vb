@@ -37,6 +37,8 @@ Public Class UcTextBox
             Return MyBase.Text
         End Get
         Set(ByVal value As String)
+            ' Nothing clears the box, as in a plain TextBox.
+            If IsNothing(value) Then value = ""
             ' Only CR is stripped, so an assigned CR LF pair keeps its LF.
             If Me._allowNewlineCharacter = False Then
                 value = value.Replace(vbCr, "")
