@@ -144,6 +144,7 @@ Public Class Form1
     Private Sub UcButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UcButton1.Click
         Dim frm2 As New Form2
         frm2.ShowDialog(Me)
+        frm2.Dispose()
     End Sub
 
 #End Region
