@@ -24,8 +24,7 @@ EndHere:
 
     ' Focus goes back from the radio button's container (GroupBox or Panel).
     Private Sub FNC_SEL_PRE_CTL()
-        Dim CTL As Control = Me
-        Call New UTL_Melravex().FNC_SEL_PRE_CTL(CTL)
+        Call New UTL_Melravex().FNC_SEL_PRE_CTL(Me)
     End Sub
 
 End Class
