@@ -374,10 +374,10 @@ Public Class UcMultirow130924
             CType(UTL_Com.FindControl(Me, CType(_tabIndex, String)), Row130923B).Name = _tabIndex + 1
         Next
         _newRow = New Row130923B
-        _newRow.TabIndex = CType(index, String)
+        _newRow.TabIndex = index
         ' The name must be set before Add, because the ControlAdded handler decides from a numeric
         ' name whether to attach the row's CellClick and CellTextChanged events.
-        _newRow.Name = CType(index, String)
+        _newRow.Name = index
         PNL_Row.Controls.Add(_newRow)
         ' Add appends to the end, so this moves the new row to its index and keeps the top-down
         ' display order in step with the names.

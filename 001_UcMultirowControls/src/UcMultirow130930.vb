@@ -365,9 +365,9 @@ Public Class UcMultirow130930
 
         For num As Long = CLng(index) + 1 To _maxMrow - 1
             'タブインデックスを変更
-            CType(UTL_Com.FindControl(Me, num), Row130923B).TabIndex = CLng(num - 1)
+            CType(UTL_Com.FindControl(Me, num), Row130923B).TabIndex = num - 1
             'インデックスを変更
-            CType(UTL_Com.FindControl(Me, num), Row130923B).Name = CLng(num - 1)
+            CType(UTL_Com.FindControl(Me, num), Row130923B).Name = num - 1
         Next
 
         ' Lowered only after the loop, which uses the old count as its bound.
@@ -387,7 +387,7 @@ Public Class UcMultirow130930
         ' Renames run from the last row down, so each row moves to a name that is already free.
         ' For 3 rows and index "1", row 2 becomes 3, row 1 becomes 2, and "1" is left for the new
         ' row.
-        For num = _maxMrow - 1 To CInt(CLng(index)) Step -1
+        For num = _maxMrow - 1 To CInt(index) Step -1
             'タブインデックスを変更
             CType(UTL_Com.FindControl(Me, num), Row130923B).TabIndex = num + 1
             'インデックスを変更
@@ -446,7 +446,7 @@ Public Class UcMultirow130930
                         summaryCell(summaryCell.Length - 1) = i
                         ' After each match the array grows by one, so it always ends with an empty
                         ' slot, and the loop below skips Nothing entries.
-                        ReDim Preserve summaryCell(summaryCell.Length + 1 - 1)
+                        ReDim Preserve summaryCell(summaryCell.Length)
                     End If
                 End If
             End If
@@ -457,7 +457,7 @@ Public Class UcMultirow130930
                 If CType(i, UserControls.MelravexNumber).CellMateName <> "" Then
                     If CType(i, UserControls.MelravexNumber).Summary = True Then
                         summaryCell(summaryCell.Length - 1) = i
-                        ReDim Preserve summaryCell(summaryCell.Length + 1 - 1)
+                        ReDim Preserve summaryCell(summaryCell.Length)
                     End If
                 End If
             End If

@@ -33,8 +33,7 @@ Public Class UcButton
         MyBase.OnKeyDown(e)
 
         ' A KeyDown handler that sets Handled skips the focus movement below.
-        If _
-        e.Handled Then
+        If e.Handled Then
             Exit Sub
         End If
 

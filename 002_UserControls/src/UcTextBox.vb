@@ -47,7 +47,7 @@ Public Class UcTextBox
             If value.Length < Me.MaxLength Then
                 MyBase.Text = value
             Else
-                MyBase.Text = value.Substring(0, CInt(IIf(IsNothing(Me.MaxLength), 0, Me.MaxLength)))
+                MyBase.Text = value.Substring(0, Me.MaxLength)
             End If
         End Set
     End Property
