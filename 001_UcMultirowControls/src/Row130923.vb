@@ -175,9 +175,7 @@ Public Class Row130923
             Exit Sub
         End If
 
-        Dim cell As System.Windows.Forms.Control = sender
-
-        _activeCell = cell
+        _activeCell = sender
     End Sub
 
     ''' <summary>

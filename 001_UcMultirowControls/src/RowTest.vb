@@ -307,8 +307,7 @@ Public Class RowTest
         End If
         ' Containers are hooked too, so a GroupBox or Panel can be recorded here when focus moves
         ' into it.
-        Dim activeCell As Control = DirectCast(sender, Control)
-        _activeCell = activeCell
+        _activeCell = DirectCast(sender, Control)
     End Sub
 
     Private Sub ChildControls_ControlAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles Me.ControlAdded

@@ -424,8 +424,7 @@ Public Class Row130923B
         If sender Is Nothing Then Exit Sub
         If Not TypeOf (sender) Is Control Then Exit Sub
 
-        Dim newy As Control = CType(sender, Control)
-        _activeCell = newy
+        _activeCell = CType(sender, Control)
 
     End Sub
 
