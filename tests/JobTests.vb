@@ -139,6 +139,15 @@ Public Class JobTests
             Application.DoEvents()
 
             Assert.Same(Find(Of Control)(form, "UcMultirowTest1", "2", "MelravexNumber1"), Focused(form))
+
+            ' Focus entering the rows lands in row 0 first; the cell set there still gets it.
+            Find(Of Control)(form, "GroupBox1", "TXT_アクティブ行").Text = "0"
+            Click(form, "GroupBox1", "Button4")
+            Enter(before)
+            form.SelectNextControl(before, True, True, True, True)
+            Application.DoEvents()
+
+            Assert.Same(Find(Of Control)(form, "UcMultirowTest1", "0", "MelravexNumber1"), Focused(form))
         End Using
     End Sub
 

@@ -55,7 +55,7 @@ Public Class RowTest
                 For Each ctlC As Control In ctl.Controls
 
                     If ctlC.Name = cellName Then
-                        ' This only records the cell; the cursor moves when FNC_FST_ENT_MROW runs.
+                        ' This only records the cell; the cursor moves when focus next enters the rows.
                         ' If no name matches, the previous active cell stays.
                         _activeCell = ctlC
                         Exit Sub

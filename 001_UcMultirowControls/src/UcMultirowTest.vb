@@ -405,9 +405,11 @@ Partial Public Class UcMultirowTest
         ' active one. Before any row has been entered, nothing happens.
         ' Mono also raises Enter on the panel when focus moves between rows, and finishes the
         ' selection that raised Enter after this handler; so only focus coming from outside is
-        ' moved, once that selection is done.
+        ' moved, once that selection is done. The cell is taken now, before the cell that this
+        ' selection lands in is recorded as its row's active cell.
         If ctrl.Name = "PNL_Row" AndAlso Not IsNothing(_activeRow) AndAlso Not PNL_Row.ContainsFocus Then
-            BeginInvoke(New MethodInvoker(AddressOf CType(_activeRow, RowTest).FNC_FST_ENT_MROW))
+            Dim cell As Control = CType(_activeRow, RowTest).FNC_ACEL_GET()
+            If Not IsNothing(cell) Then BeginInvoke(New MethodInvoker(AddressOf cell.Focus))
         ElseIf IsNumeric(ctrl.Name) = True Then
             _activeRow = ctrl
         End If
